@@ -425,7 +425,6 @@ Public Class Form1
                     ' The font size is set before the auto-resize, so the columns are measured at
                     ' 8 points.
                     .DisplayLayout.Appearance.FontData.SizeInPoints = 8
-                    .DisplayLayout.Bands(0).PerformAutoResizeColumns(False, PerformAutoSizeType.VisibleRows)
                     .DisplayLayout.Bands(0).Override.HeaderAppearance.BackColor = System.Drawing.Color.Khaki
                     ' Indices 0 to 10 follow the order in which do_SummTBL_V2 adds its columns.
                     ' Reordering those columns changes which column gets which format. "C" uses
@@ -454,6 +453,8 @@ Public Class Form1
                     .DisplayLayout.Bands(0).Columns(10).CellAppearance.TextHAlign = Infragistics.Win.HAlign.Center
                     .DisplayLayout.Bands(0).Columns(10).Format = "C"
 
+                    ' Sized after the formats are set, so that the formatted values fit.
+                    .DisplayLayout.Bands(0).PerformAutoResizeColumns(False, PerformAutoSizeType.VisibleRows)
                     'resize the grid
                     Dim tgCellBuffer As Integer = Basic_getMaxWidth(theGrid)
                     ' The grid width is the measured export width less the widest column and a
@@ -659,7 +660,6 @@ Public Class Form1
                     .DataSource = mdvSummary
                     .SetDataBinding(mdvSummary, "")
                     .DisplayLayout.Appearance.FontData.SizeInPoints = 8
-                    .DisplayLayout.Bands(0).PerformAutoResizeColumns(False, PerformAutoSizeType.VisibleRows)
                     .DisplayLayout.Bands(0).Override.HeaderAppearance.BackColor = System.Drawing.Color.Khaki
                     .DisplayLayout.Bands(0).Columns(0).CellAppearance.TextHAlign = Infragistics.Win.HAlign.Center
                     .DisplayLayout.Bands(0).Columns(0).Format = "C"
@@ -683,6 +683,8 @@ Public Class Form1
                     .DisplayLayout.Bands(0).Columns(10).CellAppearance.TextHAlign = Infragistics.Win.HAlign.Center
                     .DisplayLayout.Bands(0).Columns(10).Format = "C"
 
+                    ' Sized after the formats are set, so that the formatted values fit.
+                    .DisplayLayout.Bands(0).PerformAutoResizeColumns(False, PerformAutoSizeType.VisibleRows)
                     'resize the grid
                     Dim tgCellBuffer As Integer = Basic_getMaxWidth(theGrid)
                     .Width = (Basic_GetExportSize(theGrid) - (tgCellBuffer + 65))
