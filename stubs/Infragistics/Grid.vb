@@ -133,7 +133,7 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Class UltraGridColumn
         Private ReadOnly mDescriptor As PropertyDescriptor
 
-        ' In pixels.
+        ' In pixels: 100 until the column is sized.
         Public Property Width As Integer = 100
         Public Property Hidden As Boolean
         ' A .NET format string for the cell values.
