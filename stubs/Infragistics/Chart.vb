@@ -136,7 +136,7 @@ Namespace Infragistics.Win.UltraWinChart
             g.FillRectangle(Brushes.White, 0, 0, Width, Height)
             Dim titleFont As New Font("Arial", 8, FontStyle.Bold)
             Dim titleHeight = If(TitleTop.Visible, titleFont.GetHeight(g) + 4, 0)
-            g.DrawString(TitleTop.Text, titleFont, Brushes.Black, New RectangleF(0, 2, Width, titleHeight), New StringFormat With {.Alignment = TitleTop.HorizontalAlign})
+            If TitleTop.Visible Then g.DrawString(TitleTop.Text, titleFont, Brushes.Black, New RectangleF(0, 2, Width, titleHeight), New StringFormat With {.Alignment = TitleTop.HorizontalAlign})
             Dim legendHeight = If(Legend.Visible, Height * Legend.SpanPercentage / 100.0F, 0.0F)
 
             Dim pane As New ZedGraph.GraphPane(New RectangleF(0, titleHeight, Width, Height - titleHeight - legendHeight), "", "", "")
