@@ -86,7 +86,7 @@ Namespace Infragistics.Win.UltraWinGrid.DocumentExport
 
         Friend Sub Draw(g As XGraphics, width As Double) Implements Report.IBlock.Draw
             Dim font As New XFont("Arial", mFontSize)
-            Dim fill As New XSolidBrush(XColor.FromArgb(mBackColor.ToArgb()))
+            Dim fill = New Graphics.Brush(mBackColor).ToXBrush()
             Dim x = 0.0
             For i = 0 To mTexts.Count - 1
                 Dim box As New XRect(x, 0, mWidths(i), mHeight)
