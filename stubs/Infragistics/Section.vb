@@ -127,14 +127,15 @@ Namespace Infragistics.Documents.Reports.Report.Section
                           End Sub
 
             For Each block In Blocks
-                Dim scale = If(fitToMargins, Math.Min(1, width / block.Size.Width), 1)
-                If g Is Nothing OrElse y + block.Size.Height * scale > size.Height - mFooter.Height Then newPage()
+                Dim blockSize = block.Size
+                Dim scale = If(fitToMargins, Math.Min(1, width / blockSize.Width), 1)
+                If g Is Nothing OrElse y + blockSize.Height * scale > size.Height - mFooter.Height Then newPage()
                 Dim state = g.Save()
                 g.TranslateTransform(PageMargins.Left, y)
                 g.ScaleTransform(scale)
                 block.Draw(g, width / scale)
                 g.Restore(state)
-                y += block.Size.Height * scale
+                y += blockSize.Height * scale
             Next
             If g Is Nothing Then newPage()
             g.Dispose()
