@@ -44,7 +44,8 @@ Public Class Form1
     ''' </summary>
     Private Sub btnDoIT_Click(sender As Object, e As EventArgs) Handles btnDoIT.Click
         Dim strProcName As String = My.Application.Info.Title & ".Form1.btnDoIT_Click"
-        Dim strPath As String = "C:\"
+        ' The user's Documents folder, which a user without admin rights may write to.
+        Dim strPath As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & System.IO.Path.DirectorySeparatorChar
         Dim FName As String = ""
         Dim strReportNM As String = ""
 

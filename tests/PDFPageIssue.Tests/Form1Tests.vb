@@ -4,8 +4,8 @@ Imports Xunit
 ' whose "Do It!" button is clicked. The tests of this class run one after another, since they share
 ' the report file.
 Public Class Form1Tests
-    ' Under Mono the "C:\" path is one file of that name in the working folder.
-    Private Shared ReadOnly ReportPath As String = Path.GetFullPath("C:\Rpt_Games_Monthly-Summary_RunBy_TESTUSER.pdf")
+    ' The report goes to the user's Documents folder.
+    Private Shared ReadOnly ReportPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Rpt_Games_Monthly-Summary_RunBy_TESTUSER.pdf")
 
     ' What each page of the report holds: its header title, formatted cells of its table, and its
     ' page number.
