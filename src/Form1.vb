@@ -39,8 +39,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Builds the whole report from the sample tables, writes it as a PDF and opens it. Any
-    ''' exception in the outer Try is caught and dropped, so the message box shows only when every
-    ''' step succeeds.
+    ''' exception in the outer Try is caught and its message is shown in place of "Done I Am!".
     ''' </summary>
     Private Sub btnDoIT_Click(sender As Object, e As EventArgs) Handles btnDoIT.Click
         Dim strProcName As String = My.Application.Info.Title & ".Form1.btnDoIT_Click"
@@ -107,7 +106,7 @@ Public Class Form1
             MessageBox.Show("Done I Am!")
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>

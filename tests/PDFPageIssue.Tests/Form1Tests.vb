@@ -24,8 +24,14 @@ Public Class Form1Tests
         End Using
     End Function
 
+    ' Under Mono the PDF cannot be opened, and Form1 says so in a message box: the timer closes it,
+    ' so that the click returns.
     Private Shared Sub ClickDoIt(form As Form1)
-        DirectCast(form.Controls("btnDoIT"), Button).PerformClick()
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(open) open IsNot form).ToList().ForEach(Sub(open) open.Close())
+            closer.Start()
+            DirectCast(form.Controls("btnDoIT"), Button).PerformClick()
+        End Using
     End Sub
 
     Private Shared Sub AssertCompleteReport()
