@@ -98,8 +98,10 @@ Public Class Form1
 
             Dim objP As Process = New Process
             With objP
-                ' Opens the PDF with whatever program is associated with the file type.
-                Process.Start(strSaveFileAs)
+                ' Opens the PDF with whatever program is associated with the file type, then
+                ' releases this process object.
+                .StartInfo.FileName = strSaveFileAs
+                .Start()
                 .Close()
             End With
 
