@@ -1692,8 +1692,8 @@ Public Class Form1
 
             drTotCharges("{7/2016} Tot Charges") = 265201.00
             drTotCharges("{7/2016} % of Total") = 13.01
-            drTotCharges("{8/2016} Tot Charges") = 287680.00
-            drTotCharges("{8/2016} % of Total") = 13.89
+            drTotCharges("{8/2016} Tot Charges") = 314769.00
+            drTotCharges("{8/2016} % of Total") = 15.2
 
             'APPEND r TO MASTER TABLE
             dt1.Rows.Add(drTotCharges)
