@@ -2387,7 +2387,7 @@ Public Class Form1
 
             'FILL IT UP
 
-            drLCs_Chart1("ILEC") = "Lost Patrol"        'WORDING
+            drLCs_Chart1("ILEC") = "Dark Future"        'WORDING
 
             drLCs_Chart1("[3/2016]") = 51087
             drLCs_Chart1("[4/2016]") = 50826
