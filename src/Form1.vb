@@ -311,8 +311,8 @@ Public Class Form1
                 Dim objCTAppear As Infragistics.UltraChart.Resources.Appearance.ChartTextAppearance =
                     New Infragistics.UltraChart.Resources.Appearance.ChartTextAppearance()
                 objCTAppear.ItemFormatString = "<DATA_VALUE:$00.00>"
-                ' This chart text is added once and never removed. Its dollar format therefore
-                ' also applies to the data labels of the line count chart and the third chart.
+                ' This chart text stays on the control: the line count chart below switches its
+                ' format to whole numbers, and the third chart back to dollars.
                 .LineChart.ChartText.Add(objCTAppear)
 
                 'DISPLAY "1" PIXEL BORDER AROUND CHART
@@ -349,10 +349,11 @@ Public Class Form1
                 ' Clearing the source first drops the old binding before the next table is bound.
                 .DataSource = Nothing
                 .TitleTop.Text = "Line Count! Vendor: " & msItems(13)
-                ' Only the Y labels and tooltips switch to whole numbers for the count chart. The
-                ' chart text format added above stays as it was.
+                ' The Y labels, tooltips and chart text switch to whole numbers for the count
+                ' chart.
                 .Axis.Y.Labels.ItemFormatString = "<DATA_VALUE:0>"
                 .Tooltips.FormatString = "<DATA_VALUE:0>"
+                .LineChart.ChartText(0).ItemFormatString = "<DATA_VALUE:0>"
 
                 .DataSource = mdvSum_Chart2_V2
                 .DataBind()
@@ -377,6 +378,7 @@ Public Class Form1
                 .TitleTop.Text = "Total Current Charges: " & msItems(13)
                 .Axis.Y.Labels.ItemFormatString = "<DATA_VALUE:$00.00>"
                 .Tooltips.FormatString = "<DATA_VALUE:0>"
+                .LineChart.ChartText(0).ItemFormatString = "<DATA_VALUE:$00.00>"
 
                 .DataSource = mdvSum_Chart3_V2
                 .DataBind()
@@ -596,6 +598,7 @@ Public Class Form1
                 .TitleTop.Text = "Line Count! Vendor: " & msItems(13)
                 .Axis.Y.Labels.ItemFormatString = "<DATA_VALUE:0>"
                 .Tooltips.FormatString = "<DATA_VALUE:0>"
+                .LineChart.ChartText(0).ItemFormatString = "<DATA_VALUE:0>"
 
                 .DataSource = mdvSum_Chart2
                 .DataBind()
@@ -620,6 +623,7 @@ Public Class Form1
                 .TitleTop.Text = "Total Current Charges: " & msItems(13)
                 .Axis.Y.Labels.ItemFormatString = "<DATA_VALUE:$00.00>"
                 .Tooltips.FormatString = "<DATA_VALUE:0>"
+                .LineChart.ChartText(0).ItemFormatString = "<DATA_VALUE:$00.00>"
 
                 .DataSource = mdvSum_Chart3
                 .DataBind()
