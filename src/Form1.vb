@@ -397,6 +397,7 @@ Public Class Form1
             objChart.Height = cvHeight
 
             objChart.RenderPdfFriendlyGraphics(graphSum_Chart)
+            objChart.Dispose()
         End If
 
     End Sub
@@ -486,6 +487,9 @@ Public Class Form1
 
                 'APPEND SUMMARY CHART
                 do_FM_ESS_PVendor_SummariesCharts_V2(objRptSection, theGrid)
+
+                exporter.Dispose()
+                theGrid.Dispose()
 
             End If
         End If
@@ -642,6 +646,7 @@ Public Class Form1
             objChart.Height = cvHeight
 
             objChart.RenderPdfFriendlyGraphics(graphSum_Chart)
+            objChart.Dispose()
         End If
     End Sub
     ''' <summary>
@@ -707,6 +712,9 @@ Public Class Form1
 
                 'APPEND SUMMARY CHART
                 do_FM_ESS_PVendor_SummariesCharts(objRptSection, theGrid)
+
+                exporter.Dispose()
+                theGrid.Dispose()
 
             End If
         End If
@@ -837,6 +845,7 @@ Public Class Form1
             objChart.Width = (cvWidth)
             objChart.Height = cvHeight
             objChart.RenderPdfFriendlyGraphics(graphSum_Chart)
+            objChart.Dispose()
 
         End If
     End Sub
@@ -897,6 +906,9 @@ Public Class Form1
 
             'APPEND TOTAL CHARGES CHART
             do_FM_ESS_P2_CurrentChargesCharts(objRptSection, theGrid)
+
+            exporter.Dispose()
+            theGrid.Dispose()
 
         End If
 
@@ -982,6 +994,9 @@ Public Class Form1
 
             'APPEND LINECOUNT CHART
             do_FM_ESS_P1_LineCountsCharts(objRptSection, theGrid)
+
+            exporter.Dispose()
+            theGrid.Dispose()
 
         End If
 
@@ -1085,6 +1100,7 @@ Public Class Form1
             objChart.Width = (cvWidth)
             objChart.Height = cvHeight
             objChart.RenderPdfFriendlyGraphics(graphSum_Chart)
+            objChart.Dispose()
 
         End If
     End Sub
