@@ -122,9 +122,7 @@ Public Class Form1
         ' TargetPaperSize set before Export. CInt rounds the difference to a whole number.
         Dim diff As Integer = CInt(e.Section.PageSize.Width - e.Layout.Grid.Width)
         If diff > 0 Then
-            ' Cast(Of Object) makes column.Hidden a late-bound call. It compiles only while Option
-            ' Strict is Off.
-            Dim visibleColumns As Integer = e.Layout.Bands(0).Columns.Cast(Of Object)().Where(Function(column) column.Hidden = False).Count()
+            Dim visibleColumns As Integer = e.Layout.Bands(0).Columns.Cast(Of UltraGridColumn)().Where(Function(column) column.Hidden = False).Count()
             ' Each column's share is converted from report points to pixels, because grid column
             ' widths are in pixels.
             Dim extension As Single = Infragistics.Win.DrawUtility.PointsToPixels(CSng(diff / visibleColumns), True)
